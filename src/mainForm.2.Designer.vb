@@ -1,0 +1,62 @@
+Partial Class mainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents temperature As System.Windows.Forms.DataGridView
+    Friend WithEvents rc_menu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents copy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents paste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents add_above As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents add_below As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents production As System.Windows.Forms.DataGridView
+    Private WithEvents radius_lb As System.Windows.Forms.Label
+    Private WithEvents width_lb As System.Windows.Forms.Label
+    Private WithEvents geometry_lb As System.Windows.Forms.Label
+    Private WithEvents surface_lb As System.Windows.Forms.Label
+    Private WithEvents density_lb As System.Windows.Forms.Label
+    Private WithEvents physics_lb As System.Windows.Forms.Label
+    Private WithEvents range_lb As System.Windows.Forms.Label
+    Private WithEvents northB_lb As System.Windows.Forms.Label
+    Private WithEvents EastB_lb As System.Windows.Forms.Label
+    Private WithEvents verticalB_lb As System.Windows.Forms.Label
+    Private WithEvents altitude_lb As System.Windows.Forms.Label
+    Private WithEvents pressure_lb As System.Windows.Forms.Label
+    Private WithEvents g_lb As System.Windows.Forms.Label
+    Private WithEvents radius_txt As System.Windows.Forms.TextBox
+    Private WithEvents width_txt As System.Windows.Forms.TextBox
+    Private WithEvents geometry_txt As System.Windows.Forms.ComboBox
+    Private WithEvents surface_txt As System.Windows.Forms.ComboBox
+    Private WithEvents density_txt As System.Windows.Forms.TextBox
+    Private WithEvents physics_txt As System.Windows.Forms.ComboBox
+    Private WithEvents range_txt As System.Windows.Forms.TextBox
+    Private WithEvents northB_txt As System.Windows.Forms.TextBox
+    Private WithEvents eastB_txt As System.Windows.Forms.TextBox
+    Private WithEvents verticalB_txt As System.Windows.Forms.TextBox
+    Private WithEvents altitude_txt As System.Windows.Forms.TextBox
+    Private WithEvents pressure_txt As System.Windows.Forms.TextBox
+    Private WithEvents g_txt As System.Windows.Forms.TextBox
+    Private WithEvents density_hlp As System.Windows.Forms.Label
+    Private WithEvents physics_hlp As System.Windows.Forms.Label
+    Private WithEvents range_hlp As System.Windows.Forms.Label
+    Private WithEvents northB_hlp As System.Windows.Forms.Label
+    Private WithEvents eastB_hlp As System.Windows.Forms.Label
+    Private WithEvents verticalB_hlp As System.Windows.Forms.Label
+    Private WithEvents altitude_hlp As System.Windows.Forms.Label
+    Private WithEvents pressure_hlp As System.Windows.Forms.Label
+    Private WithEvents g_hlp As System.Windows.Forms.Label
+    Private WithEvents radius_hlp As System.Windows.Forms.Label
+    Private WithEvents width_hlp As System.Windows.Forms.Label
+    Private WithEvents surface_hlp As System.Windows.Forms.Label
+    Friend WithEvents help As System.Windows.Forms.ToolTip
+    Friend WithEvents composition As System.Windows.Forms.DataGridView
+    Friend WithEvents tracking As System.Windows.Forms.DataGridView
+    Friend WithEvents simulation As System.Windows.Forms.DataGridView
+    Friend WithEvents spectrum As System.Windows.Forms.DataGridView
+    Private WithEvents maxazimuth_lb As System.Windows.Forms.Label
+    Private WithEvents maxazimuth_txt As System.Windows.Forms.TextBox
+    Private WithEvents maxazimuth_hlp As System.Windows.Forms.Label
+    Private WithEvents minazimuth_lb As System.Windows.Forms.Label
+    Private WithEvents minazimuth_txt As System.Windows.Forms.TextBox
+    Private WithEvents minazimuth_hlp As System.Windows.Forms.Label
+
+End Class
