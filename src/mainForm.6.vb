@@ -6,15 +6,6 @@ Partial Public Class mainForm
     'Required by the Windows Form Designer
 
     ''' <summary>
-    ''' This Win32 call sets the title of another process's window. It is used to label the launched
-    ''' dosimetry process so later launches can find it by title.
-    ''' </summary>
-    <DllImportAttribute("user32.dll")>
-    Public Shared Function SetWindowText(hwnd As IntPtr, windowName As String) As Boolean
-
-    End Function
-
-    ''' <summary>
     ''' This returns the help text for a help label, chosen by comparing control names. Every help
     ''' label therefore needs a distinct Name. A label with no matching case gets Nothing, and so
     ''' does any exception after its message is shown.

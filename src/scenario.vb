@@ -844,14 +844,14 @@ Public Class scenario
             Dim i As Integer
             For i = 0 To caracteres.Length - 1
                 ' Only letters and the subscript digits U+2080 to U+2089 are allowed.
-                If ("abcdefghijklmnopqrtuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ" + ChrW(8320) + ChrW(8321) + ChrW(8322) + ChrW(8323) + ChrW(8324) + ChrW(8325) + ChrW(8326) + ChrW(8327) + ChrW(8328) + ChrW(8329)).IndexOf(caracteres(i).ToString) < 0 Then Return False
+                If ("abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ" + ChrW(8320) + ChrW(8321) + ChrW(8322) + ChrW(8323) + ChrW(8324) + ChrW(8325) + ChrW(8326) + ChrW(8327) + ChrW(8328) + ChrW(8329)).IndexOf(caracteres(i).ToString) < 0 Then Return False
                 ' The first character must be uppercase, and a lowercase letter must follow an
                 ' uppercase one, so symbols have at most two letters. A subscript zero may not
                 ' follow a letter, so no count starts with zero.
                 If i = 0 And ("ABCDEFGHIJKLMNOPQRSTUVWXYZ").IndexOf(caracteres(i).ToString) < 0 Then Return False
                 If i > 0 Then
-                    If ("abcdefghijklmnopqrtuvwxyz").IndexOf(caracteres(i).ToString) >= 0 And ("ABCDEFGHIJKLMNOPQRSTUVWXYZ").IndexOf(caracteres(i - 1).ToString) < 0 Then Return False
-                    If caracteres(i).ToString = ChrW(8320) And ("abcdefghijklmnopqrtuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ").IndexOf(caracteres(i - 1).ToString) >= 0 Then Return False
+                    If ("abcdefghijklmnopqrstuvwxyz").IndexOf(caracteres(i).ToString) >= 0 And ("ABCDEFGHIJKLMNOPQRSTUVWXYZ").IndexOf(caracteres(i - 1).ToString) < 0 Then Return False
+                    If caracteres(i).ToString = ChrW(8320) And ("abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ").IndexOf(caracteres(i - 1).ToString) >= 0 Then Return False
                 End If
             Next
             'then check if the atomslist every element is in the element list
@@ -1162,10 +1162,10 @@ Public Class scenario
             ' The last division always ends at top_altitude, whatever its density change.
             division_output.Rows.Add({(top_altitude + layer_start) / 2, top_altitude - layer_start, j + 1, layer_mass / (top_altitude - layer_start)})
 
-            ' An altitude layer the steps never reached still has a null depth, and returning this
-            ' text makes check report it. max_depth is the surface depth and min_depth is the top
-            ' depth.
-            If tracking_output.Select("depth is NULL").Count > 0 Then
+            ' A layer the steps never reached still has a null depth (altitude layers) or a null
+            ' altitude (depth layers outside the atmosphere's depths), and returning this text
+            ' makes check report it. max_depth is the surface depth and min_depth is the top depth.
+            If tracking_output.Select("depth is NULL or altitude is NULL").Count > 0 Then
                 calculated += "Atmospheric Depth: Min Value = " + CStr(min_depth) + "g/cm2 and Max Value = " + CStr(max_depth) + "g/cm2"
             End If
 
