@@ -30,6 +30,11 @@ Module form_driver
         Return form.Controls.Find(name, True)(0)
     End Function
 
+    ''' <summary>Whether the control shows once its window does: the tests' form is never shown.</summary>
+    Function shown(control As Control) As Boolean
+        Return GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(control)
+    End Function
+
     Function current(form As mainForm) As scenario
         Dim opened As settings = field(form, "settingsObj")
         Return opened.scenarioObj(opened.currentscenario)
