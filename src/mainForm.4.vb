@@ -259,6 +259,7 @@ Partial Public Class mainForm
             ' "Stop" cancels it.
             If librarydownload_btn.Text = "Download" Then
                 If browser.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    catch_geant4links()
                     library_txt.Text = ""
                     library_btn.Enabled = False
                     library_aborted = False
@@ -344,6 +345,7 @@ Partial Public Class mainForm
         Try
             If datasetsdownload_btn.Text = "Download" Then
                 If browser.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    catch_geant4links()
                     datasets_txt.Text = ""
                     datasets_btn.Enabled = False
                     datasets_aborted = False

@@ -35,6 +35,22 @@ Module form_driver
         Return GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(control)
     End Function
 
+    ''' <summary>The folder that the form's folder dialog is to be answered with.</summary>
+    Sub choose_folder(form As mainForm, folder As String)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        form.GetType.GetProperty("browser", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form).SelectedPath = folder
+    End Sub
+
+    ''' <summary>Lets the form handle its events until done, as its message loop would.</summary>
+    Sub wait_until(done As Func(Of Boolean))
+        Dim limit As Date = Now.AddSeconds(60)
+        While Not done() AndAlso Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
     Function current(form As mainForm) As scenario
         Dim opened As settings = field(form, "settingsObj")
         Return opened.scenarioObj(opened.currentscenario)
@@ -50,8 +66,13 @@ Module form_driver
         Dim texts As New List(Of String)
         Dim watch As New Timer With {.Interval = 50}
         AddHandler watch.Tick, Sub()
-                                   Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
+                                   Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
                                    If box Is Nothing Then Exit Sub
+                                   ' A folder dialog is answered with the folder chosen before it opened.
+                                   If box.GetType.Name <> "MessageBoxForm" Then
+                                       CType(box.AcceptButton, Button).PerformClick()
+                                       Exit Sub
+                                   End If
                                    texts.Add(field(box, "msgbox_text"))
                                    Dim buttons As Button() = field(box, "buttons")
                                    Dim chosen As Button = buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = answer)

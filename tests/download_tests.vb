@@ -1,0 +1,55 @@
+Imports DYASTIMA_GUI
+
+''' <summary>Jobs 15 and 16: the Download buttons take the current links from the stand-in site.</summary>
+Public Class download_tests
+    Implements IDisposable
+    Private ReadOnly site As Process
+
+    Public Sub New()
+        lay_out()
+        site = Process.Start(New ProcessStartInfo("python3", Path.GetFullPath("../../../../stubs/download_site.py")) With {.UseShellExecute = False})
+        For tries As Integer = 1 To 80
+            Try
+                Using client As New Net.WebClient
+                    client.DownloadString("http://downloads.example/apps/dyastima/geant4links")
+                End Using
+                Exit For
+            Catch ex As Net.WebException
+                Threading.Thread.Sleep(250)
+            End Try
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        site.Kill()
+        site.WaitForExit()
+    End Sub
+
+    <Fact>
+    Public Sub the_library_is_downloaded_and_unpacked_into_the_chosen_folder()
+        Dim form As mainForm = open_form()
+        Dim folder As String = Path.GetFullPath("geant4_library")
+        choose_folder(form, folder)
+        Assert.Empty(boxes(Sub()
+                               click(form, "librarydownload_btn")
+                               wait_until(Function() find(form, "librarydownload_btn").Text = "Download")
+                           End Sub))
+        Assert.Equal(folder & "\Geant4-10.4.2-Windows-\bin", find(form, "library_txt").Text)
+        Assert.True(File.Exists(folder & "/Geant4-10.4.2-Windows-/bin/G4standin.dll"))
+    End Sub
+
+    <Fact>
+    Public Sub the_datasets_are_downloaded_and_unpacked_one_after_another()
+        Dim form As mainForm = open_form()
+        Dim folder As String = Path.GetFullPath("geant4_datasets")
+        choose_folder(form, folder)
+        Assert.Empty(boxes(Sub()
+                               click(form, "datasetsdownload_btn")
+                               wait_until(Function() find(form, "datasetsdownload_btn").Text = "Download")
+                           End Sub))
+        Assert.Equal(folder, find(form, "datasets_txt").Text)
+        Dim datasets As String() = field(form, "datasets_extracted")
+        Assert.Equal(11, datasets.Length)
+        Assert.All(datasets, Sub(dataset) Assert.True(File.Exists(folder & "/" & dataset & "/standin.dat"), dataset))
+    End Sub
+End Class
