@@ -25,15 +25,21 @@ Public Class download_tests
         site.WaitForExit()
     End Sub
 
+    ''' <summary>Clicks the Download button of what, into a new folder, until it shows Download again.</summary>
+    Private Function download(form As mainForm, what As String) As String
+        Dim folder As String = Path.GetFullPath("geant4_" & what)
+        choose_folder(form, folder)
+        Assert.Empty(boxes(Sub()
+                               click(form, what & "download_btn")
+                               wait_until(Function() find(form, what & "download_btn").Text = "Download")
+                           End Sub))
+        Return folder
+    End Function
+
     <Fact>
     Public Sub the_library_is_downloaded_and_unpacked_into_the_chosen_folder()
         Dim form As mainForm = open_form()
-        Dim folder As String = Path.GetFullPath("geant4_library")
-        choose_folder(form, folder)
-        Assert.Empty(boxes(Sub()
-                               click(form, "librarydownload_btn")
-                               wait_until(Function() find(form, "librarydownload_btn").Text = "Download")
-                           End Sub))
+        Dim folder As String = download(form, "library")
         Assert.Equal(folder & "\Geant4-10.4.2-Windows-\bin", find(form, "library_txt").Text)
         Assert.True(File.Exists(folder & "/Geant4-10.4.2-Windows-/bin/G4standin.dll"))
     End Sub
@@ -41,12 +47,7 @@ Public Class download_tests
     <Fact>
     Public Sub the_datasets_are_downloaded_and_unpacked_one_after_another()
         Dim form As mainForm = open_form()
-        Dim folder As String = Path.GetFullPath("geant4_datasets")
-        choose_folder(form, folder)
-        Assert.Empty(boxes(Sub()
-                               click(form, "datasetsdownload_btn")
-                               wait_until(Function() find(form, "datasetsdownload_btn").Text = "Download")
-                           End Sub))
+        Dim folder As String = download(form, "datasets")
         Assert.Equal(folder, find(form, "datasets_txt").Text)
         Dim datasets As String() = field(form, "datasets_extracted")
         Assert.Equal(11, datasets.Length)
