@@ -51,11 +51,6 @@ Module form_driver
         End While
     End Sub
 
-    Function current(form As mainForm) As scenario
-        Dim opened As settings = field(form, "settingsObj")
-        Return opened.scenarioObj(opened.currentscenario)
-    End Function
-
     ''' <summary>Raises the control's Click, as a click on it does.</summary>
     Sub click(form As mainForm, name As String)
         invoke(find(form, name), "OnClick", EventArgs.Empty)
