@@ -50,8 +50,8 @@ Public Class extraction_tests
         Assert.False(File.Exists(Path.GetFullPath("evil.txt")))
         ' The library download checks every entry before it unpacks any.
         File.Copy(zip("library.zip", Nothing, "Geant4/bin/G4.dll", "../evil.txt"), folder & "/library.zip")
-        form.GetType.GetField("library_folder", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, folder)
-        form.GetType.GetField("library_file", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, "library.zip")
+        set_field(form, "library_folder", folder)
+        set_field(form, "library_file", "library.zip")
         Dim said As List(Of String) = boxes(Sub() invoke(form, "DownloadCompletedCallback_library", Nothing, New AsyncCompletedEventArgs(Nothing, False, Nothing)))
         Assert.Equal({"Invalid entry path in archive: ../evil.txt"}, said)
         Assert.False(Directory.Exists(folder & "/Geant4"))

@@ -16,7 +16,7 @@ Module form_driver
         Else
             opened.scenarioObj.AddRange(scenarios)
         End If
-        form.GetType.GetField("settingsObj", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, opened)
+        set_field(form, "settingsObj", opened)
         find(form, "runid_cb").Items.Add("NEW RUN: Current Scenario")
         find(form, "runid_cb").SelectedIndex = 0
         If scenarios.Length > 0 Then invoke(form, "read_scenario")

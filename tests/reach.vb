@@ -10,6 +10,10 @@ Module reach
         Return owner.GetType.GetField(name, members).GetValue(owner)
     End Function
 
+    Sub set_field(owner As Object, name As String, value As Object)
+        owner.GetType.GetField(name, members).SetValue(owner, value)
+    End Sub
+
     Function invoke(owner As Object, name As String, ParamArray args As Object()) As Object
         Return owner.GetType.GetMethod(name, members).Invoke(owner, args)
     End Function
