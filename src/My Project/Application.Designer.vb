@@ -7,6 +7,13 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.DYASTIMA_GUI.mainForm
         End Sub
+
+        ' Mono's default text rendering clips the small bold "?" help labels to empty boxes.
+        Protected Shared Shadows ReadOnly Property UseCompatibleTextRendering() As Boolean
+            Get
+                Return True
+            End Get
+        End Property
     End Class
 
 End Namespace
