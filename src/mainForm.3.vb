@@ -80,6 +80,7 @@ Partial Public Class mainForm
 
     ' PROGRAM STARTS HERE
     Private Sub mainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim myxml As System.IO.StreamReader = Nothing
         Try
             ' all decimals to have dot separator
             Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
@@ -155,7 +156,7 @@ Partial Public Class mainForm
             ' EXISTING SCENARIO
             If System.IO.File.Exists(".\DYASTIMA_files\scenarios.xml") Then
                 ' read the xml file
-                Dim myxml As New System.IO.StreamReader(".\DYASTIMA_files\scenarios.xml")
+                myxml = New System.IO.StreamReader(".\DYASTIMA_files\scenarios.xml")
                 Dim serializer = New System.Xml.Serialization.XmlSerializer(GetType(settings))
                 settingsObj = serializer.Deserialize(myxml)
                 myxml.Close()
@@ -178,15 +179,17 @@ Partial Public Class mainForm
 
 
         Catch ex As Exception
+            If myxml IsNot Nothing Then myxml.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
 
     Private Sub catch_geant4links()
+        Dim myresponse As System.Net.WebResponse = Nothing
         Try
             ' taking the latest links for geant4 from the website
-            Dim myrequest As System.Net.WebRequest = System.Net.HttpWebRequest.Create("http://downloads.example/apps/dyastima/geant4links")
-            Dim myresponse As System.Net.WebResponse = myrequest.GetResponse()
+            Dim myrequest As System.Net.WebRequest = System.Net.HttpWebRequest.Create("https://downloads.example/apps/dyastima/geant4links")
+            myresponse = myrequest.GetResponse()
             Dim datastream As System.IO.StreamReader = New System.IO.StreamReader(myresponse.GetResponseStream())
 
             library_url = datastream.ReadLine()
@@ -197,9 +200,11 @@ Partial Public Class mainForm
             datasets_extracted = datastream.ReadLine().Split(",")
             datasets_enviromental = datastream.ReadLine().Split(",")
 
+            datastream.Close()
             myresponse.Close()
 
         Catch ex As Exception
+            If myresponse IsNot Nothing Then myresponse.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -356,13 +361,15 @@ Partial Public Class mainForm
     End Sub
 
     Private Sub writeXML()
+        Dim myxml As System.IO.StreamWriter = Nothing
         Try
-            Dim myxml As System.IO.StreamWriter = New System.IO.StreamWriter(".\DYASTIMA_files\scenarios.xml")
+            myxml = New System.IO.StreamWriter(".\DYASTIMA_files\scenarios.xml")
             Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(settings))
             ser.Serialize(myxml, settingsObj)
             myxml.Close()
 
         Catch ex As Exception
+            If myxml IsNot Nothing Then myxml.Close()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -308,8 +308,9 @@ Partial Public Class mainForm
     Private Sub DownloadCompletedCallback_library(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         Try
             ' This event also fires after CancelAsync. The flag set in the Stop branch makes this
-            ' path only reset the UI.
-            If Not library_aborted Then
+            ' path only reset the UI. A failed download is reported and not unpacked.
+            If Not library_aborted And e.Error IsNot Nothing Then MsgBox(e.Error.Message)
+            If Not library_aborted And e.Error Is Nothing Then
                 librarydownload_pgr.Value = 100
                 librarydownload_lb1.Text = "Extracting file"
                 librarydownload_pgr.Refresh()
@@ -327,6 +328,7 @@ Partial Public Class mainForm
                     End If
                 Next
                 zip.ExtractAll(library_folder, ExtractExistingFileAction.OverwriteSilently)
+                zip.Dispose()
                 ' The library path points at the bin folder inside the archive's top folder,
                 ' library_extracted.
                 library_txt.Text = spath & library_extracted & "\bin"
@@ -388,7 +390,8 @@ Partial Public Class mainForm
 
     Private Sub DownloadCompletedCallback_datasets(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         Try
-            If Not datasets_aborted Then
+            If Not datasets_aborted And e.Error IsNot Nothing Then MsgBox(e.Error.Message)
+            If Not datasets_aborted And e.Error Is Nothing Then
                 datasetsdownload_pgr.Value = 100
                 datasetsdownload_lb1.Text = "Extracting file"
                 datasetsdownload_pgr.Refresh()
@@ -445,8 +448,9 @@ Partial Public Class mainForm
     End Sub
 
     Private Sub ExtractTGZ(ByVal gzArchiveName As String, ByVal destFolder As String)
+        Dim inStream As IO.FileStream = Nothing
         Try
-            Dim inStream As IO.FileStream = IO.File.OpenRead(gzArchiveName)
+            inStream = IO.File.OpenRead(gzArchiveName)
             Dim gzipStream As IO.Stream = New GZipInputStream(inStream)
 
             Dim tarArc As TarArchive = TarArchive.CreateInputTarArchive(gzipStream)
@@ -456,14 +460,16 @@ Partial Public Class mainForm
             gzipStream.Close()
             inStream.Close()
         Catch ex As Exception
+            If inStream IsNot Nothing Then inStream.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
 
     Public Sub ExtractZipFile(ByVal archiveFilenameIn As String, ByVal password As String, ByVal outFolder As String)
         Dim zf As ICSharpCode.SharpZipLib.Zip.ZipFile = Nothing
+        Dim fs As IO.FileStream = Nothing
         Try
-            Dim fs As IO.FileStream = IO.File.OpenRead(archiveFilenameIn)
+            fs = IO.File.OpenRead(archiveFilenameIn)
             zf = New ICSharpCode.SharpZipLib.Zip.ZipFile(fs)
             ' A password is applied only when one is given.
             If (Not String.IsNullOrEmpty(password)) Then
@@ -496,11 +502,14 @@ Partial Public Class mainForm
                 Using streamWriter As IO.FileStream = IO.File.Create(fullZipToPath)
                     StreamUtils.Copy(zipStream, streamWriter, buffer)
                 End Using
+                zipStream.Close()
             Next
         Finally
             If (zf IsNot Nothing) Then
                 zf.IsStreamOwner = True   ' Makes close also shut the underlying stream
                 zf.Close()   ' Ensure we release resources
+            ElseIf fs IsNot Nothing Then
+                fs.Close()
             End If
         End Try
     End Sub

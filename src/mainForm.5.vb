@@ -89,6 +89,10 @@ Partial Public Class mainForm
                 ' The label is set and the form repainted before the queries start, because the
                 ' queries block the UI thread.
                 readdb_lb.Text = "Reading Database. Please wait!"
+                ' The arrow keys change the category without opening the list, so the lists of
+                ' the former category are cleared here too.
+                resultsaltitude_cb.Items.Clear()
+                resultsparticle_cb.Items.Clear()
                 Refresh()
                 Dim table As String = ""
                 Select Case resultscategory_cb.SelectedIndex
@@ -217,6 +221,7 @@ Partial Public Class mainForm
             readdb_lb.Text = ""
             Refresh()
             reader.Close()
+            con.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -267,6 +272,8 @@ Partial Public Class mainForm
     End Sub
 
     Private Sub bgworker_results_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgworker_results.DoWork
+        Dim con As SQLiteConnection = Nothing
+        Dim csv As StreamWriter = Nothing
         Try
             ' Numbers are joined into CSV text through the current culture, so the invariant
             ' culture keeps a period as the decimal separator whatever the machine's locale.
@@ -311,7 +318,7 @@ Partial Public Class mainForm
                     table = ""
             End Select
             Dim dbfile As String = ".\results\" & path & "\" & path & ".db"
-            Dim con As New SQLiteConnection("URI=file:" & dbfile)
+            con = New SQLiteConnection("URI=file:" & dbfile)
             con.Open()
             Dim com As New SQLiteCommand(con)
             Dim csvcount As Integer = 1
@@ -336,7 +343,7 @@ Partial Public Class mainForm
             End If
             ' The first file is numbered 1, and a StreamWriter opened on an existing path
             ' overwrites it, so earlier exports of the same table are replaced.
-            Dim csv As New StreamWriter((".\results\" & path & "\CSVs\" & table & "_" & csvcount & ".csv").ToString)
+            csv = New StreamWriter((".\results\" & path & "\CSVs\" & table & "_" & csvcount & ".csv").ToString)
             csv.WriteLine(header)
             ' Output is ordered by altitude, then by particle, both ascending.
             For a As Integer = 0 To altlist.Count - 1
@@ -409,6 +416,8 @@ Partial Public Class mainForm
             csv.Close()
             con.Close()
         Catch ex As Exception
+            If csv IsNot Nothing Then csv.Close()
+            If con IsNot Nothing Then con.Close()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -347,6 +347,8 @@ Partial Public Class mainForm
     ''' semicolon-separated line per row.
     ''' </summary>
     Private Sub dosimetry_export_btn_Click(sender As System.Object, e As System.EventArgs) Handles dosimetry_export_btn.Click
+        Dim m_dbConnection As SQLite.SQLiteConnection = Nothing
+        Dim dosimetry_result As System.IO.StreamWriter = Nothing
         Try
             If Me.dosimetry_runid_cb.SelectedIndex < 0 Then
                 MsgBox("Select a Run ID", MsgBoxStyle.Exclamation, "DYASTIMA")
@@ -355,7 +357,7 @@ Partial Public Class mainForm
             Dim runid As String = Me.dosimetry_runid_cb.SelectedItem
 
             Dim db As String = ".\results\" & runid & "\" & runid & "_DOSIMETRY.db"
-            Dim m_dbConnection As New SQLite.SQLiteConnection("URI=file:" & db)
+            m_dbConnection = New SQLite.SQLiteConnection("URI=file:" & db)
             m_dbConnection.Open()
             Dim m_command As New SQLite.SQLiteCommand(m_dbConnection)
 
@@ -367,7 +369,7 @@ Partial Public Class mainForm
 
             Dim reader As SQLite.SQLiteDataReader
             ' An existing dosimetry.csv in this folder is replaced on each export.
-            Dim dosimetry_result As New System.IO.StreamWriter(".\results\" & runid & "\CSVs\dosimetry.csv")
+            dosimetry_result = New System.IO.StreamWriter(".\results\" & runid & "\CSVs\dosimetry.csv")
             ' The header lists nine columns in order, and the loop below writes reader(0) to
             ' reader(8) in the same order. The header and the loop must change together with the
             ' view's column layout.
@@ -384,6 +386,8 @@ Partial Public Class mainForm
             m_dbConnection.Close()
             MsgBox("Export of results is completed", MsgBoxStyle.Information, "DYASTIMA")
         Catch ex As Exception
+            If dosimetry_result IsNot Nothing Then dosimetry_result.Close()
+            If m_dbConnection IsNot Nothing Then m_dbConnection.Close()
             MsgBox(ex.Message)
         End Try
     End Sub

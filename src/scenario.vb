@@ -710,6 +710,9 @@ Public Class scenario
             End If
             If Not valid_number(zenithATtracking, 0, False, Nothing, False) Then error_message += "Zenith angle @ tracking layers" + vbCrLf
             If Not valid_number(azimuthATtracking, 0, False, Nothing, False) Then error_message += "Azimuth angle @ tracking layers" + vbCrLf
+            If Not log_timeATtracking Then
+                If Not valid_number(timeATtracking, 0, False, Nothing, False) Then error_message += "Time @ tracking layers" + vbCrLf
+            End If
             ' Spatial bin sizes are checked only when spatial tracking is on. Otherwise
             ' generate_db writes '0 0 0'.
             If track_spatial Then
@@ -1128,7 +1131,7 @@ Public Class scenario
                         ' the inverse square of the distance from the planet centre. For example,
                         ' radius 6371, spectrum altitude 100000 and map altitude 0 give flux x
                         ' (6471000/6371000)^2, about flux x 1.0316.
-                        altitude_map_query += CStr(flux * ((1000 * CDbl(radius)) + CDbl(altitude)) ^ 2 / ((1000 * CDbl(radius)) + map_altitude) ^ 2) + ");"
+                        altitude_map_query += CStr(flux * ((1000 * toNumber(radius)) + toNumber(altitude)) ^ 2 / ((1000 * toNumber(radius)) + map_altitude) ^ 2) + ");"
                     End If
                     map_altitude += 1000
                 End If
@@ -1157,7 +1160,7 @@ Public Class scenario
             If geometry = "FLAT" Then
                 altitude_map_query += CStr(flux) + ");"
             Else
-                altitude_map_query += CStr(flux * ((1000 * CDbl(radius)) + CDbl(altitude)) ^ 2 / ((1000 * CDbl(radius)) + top_altitude) ^ 2) + ");"
+                altitude_map_query += CStr(flux * ((1000 * toNumber(radius)) + toNumber(altitude)) ^ 2 / ((1000 * toNumber(radius)) + top_altitude) ^ 2) + ");"
             End If
             ' The last division always ends at top_altitude, whatever its density change.
             division_output.Rows.Add({(top_altitude + layer_start) / 2, top_altitude - layer_start, j + 1, layer_mass / (top_altitude - layer_start)})
@@ -1177,7 +1180,7 @@ Public Class scenario
                 If geometry = "FLAT" Then
                     altitude_map_query += CStr(flux) + ");"
                 Else
-                    altitude_map_query += CStr(flux * ((1000 * CDbl(radius)) + CDbl(altitude)) ^ 2 / CDbl((1000 * CDbl(radius)) + tracking_output.Rows(k).Item(0)) ^ 2) + ");"
+                    altitude_map_query += CStr(flux * ((1000 * toNumber(radius)) + toNumber(altitude)) ^ 2 / CDbl((1000 * toNumber(radius)) + tracking_output.Rows(k).Item(0)) ^ 2) + ");"
                 End If
             Next
 
@@ -1195,6 +1198,7 @@ Public Class scenario
     ''' which ends in the message box.
     ''' </summary>
     Sub generate_db(ByVal x As String)
+        Dim myconn As SQLite.SQLiteConnection = Nothing
         Try
             Dim generated As String = ""
             'primary scenario settings
@@ -1328,7 +1332,7 @@ Public Class scenario
             generated = generated.Substring(0, generated.Length - 1) + vbCrLf
 
             'actual db part
-            Dim myconn As New SQLite.SQLiteConnection("URI=file:.\results\" + x + "\" + x + ".db")
+            myconn = New SQLite.SQLiteConnection("URI=file:.\results\" + x + "\" + x + ".db")
             myconn.Open()
 
             Dim mycomm As New SQLite.SQLiteCommand(myconn)
@@ -1367,6 +1371,7 @@ Public Class scenario
             ' altitude_map back from it.
             generate_db_dosimetry(x)
         Catch ex As Exception
+            If myconn IsNot Nothing Then myconn.Close()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -6,17 +6,23 @@ It makes small archives named and laid out as the GUI expects them, taking the n
 form's own lists in src/mainForm.2.vb: the library zip, whose top folder holds bin/, and one
 .tar.gz per dataset holding its dataset folder. It writes apps/dyastima/geant4links with the
 seven lines that catch_geant4links reads, points downloads.example at this machine in
-/etc/hosts (once), and serves the whole on 127.0.0.1 port 80 until it is stopped.
+/etc/hosts (once), and serves the whole over HTTPS on 127.0.0.1 port 443 until it is stopped.
+Its certificate for downloads.example is made once and added to the certificates this machine
+trusts (update-ca-certificates, which also fills Mono's store).
 """
 import http.server
 import io
 import os
 import re
+import ssl
+import subprocess
 import tarfile
 import tempfile
 import zipfile
 
-SITE = 'http://downloads.example/'
+SITE = 'https://downloads.example/'
+CERTIFICATE = '/usr/local/share/ca-certificates/downloads_example.crt'
+KEY = '/etc/ssl/private/downloads_example.key'
 FORM = os.path.join(os.path.dirname(os.path.abspath(__file__)), '..', 'src', 'mainForm.2.vb')
 
 
@@ -54,9 +60,22 @@ def point_host_here():
         hosts.write('127.0.0.1 downloads.example\n')
 
 
+def trusted_certificate():
+    if not (os.path.exists(CERTIFICATE) and os.path.exists(KEY)):
+        subprocess.run(['openssl', 'req', '-x509', '-newkey', 'rsa:2048', '-nodes', '-days', '3650',
+                        '-subj', '/CN=downloads.example', '-addext', 'subjectAltName=DNS:downloads.example',
+                        '-keyout', KEY, '-out', CERTIFICATE], check=True, capture_output=True)
+        subprocess.run(['update-ca-certificates'], check=True, capture_output=True)
+    context = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+    context.load_cert_chain(CERTIFICATE, KEY)
+    return context
+
+
 if __name__ == '__main__':
     root = tempfile.mkdtemp(prefix='download_site_')
     make_site(root)
     point_host_here()
     handler = lambda *args: http.server.SimpleHTTPRequestHandler(*args, directory=root)
-    http.server.ThreadingHTTPServer(('127.0.0.1', 80), handler).serve_forever()
+    server = http.server.ThreadingHTTPServer(('127.0.0.1', 443), handler)
+    server.socket = trusted_certificate().wrap_socket(server.socket, server_side=True)
+    server.serve_forever()

@@ -32,7 +32,8 @@ Public Class export_tests
         Assert.Equal("Records: 0", find(form, "resultsrecords_lb").Text)
         find(form, "resultssplit_txt").Text = "1"
         Assert.Equal({"No records available"}, boxes(Sub() click(form, "export_btn")))
-        pick(form, "resultscategory_cb", "Energy @ tracking layers")
+        ' The arrow keys change the category without opening the list.
+        find(form, "resultscategory_cb").SelectedItem = "Energy @ tracking layers"
         Dim altitudes As ComboBox = find(form, "resultsaltitude_cb")
         Dim particles As ComboBox = find(form, "resultsparticle_cb")
         Assert.Equal({"All Results", "0", "10000"}, altitudes.Items.Cast(Of Object).Select(Function(a) a.ToString))

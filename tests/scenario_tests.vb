@@ -179,13 +179,14 @@ Public Class scenario_tests
         Assert.Equal("", errors_after(Sub(s)
                                           s.log_energyATtracking = True : s.energyATtracking = ""
                                           s.log_energyATproduction = True : s.energyATproduction = ""
+                                          s.log_timeATtracking = True : s.timeATtracking = ""
                                           s.latitudeATtracking = "" : s.longitudeATtracking = ""
                                       End Sub))
         Dim errors As String = errors_after(Sub(s)
-                                                s.energyATtracking = "" : s.energyATproduction = ""
+                                                s.energyATtracking = "" : s.energyATproduction = "" : s.timeATtracking = "1 ms"
                                                 s.track_spatial = True : s.latitudeATtracking = "" : s.longitudeATtracking = "0"
                                             End Sub)
-        Assert.Contains("Energy @ tracking layers" & vbCrLf & "North distance @ tracking layers" & vbCrLf & "East distance @ tracking layers" & vbCrLf & "Energy @ production", errors)
+        Assert.Contains("Energy @ tracking layers" & vbCrLf & "Time @ tracking layers" & vbCrLf & "North distance @ tracking layers" & vbCrLf & "East distance @ tracking layers" & vbCrLf & "Energy @ production", errors)
     End Sub
 
     <Fact>

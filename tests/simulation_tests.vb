@@ -38,6 +38,26 @@ Public Class simulation_tests
     End Sub
 
     <Fact>
+    Public Sub a_radius_typed_with_a_decimal_comma_gives_the_same_altitude_map()
+        ' The form runs check and generate_db under the invariant culture that its Load sets.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Dim sphere As Func(Of String, String, Double) = Function(id, radius)
+                                                            Dim s As scenario = valid_scenario()
+                                                            s.geometry = "SPHERE" : s.radius = radius
+                                                            Assert.Equal("", s.check())
+                                                            Directory.CreateDirectory("results/" & id)
+                                                            s.generate_db(id)
+                                                            Return query("results/" & id & "/" & id & ".db", "SELECT normalization FROM altitude_map WHERE altitude = 0").Single()(0)
+                                                        End Function
+        Try
+            Assert.Equal(sphere("point", "6371.5"), sphere("comma", "6371,5"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub simulate_resumes_a_run_from_the_run_list()
         make_run("old_run")
         File.Delete("results/old_run/old_run_DOSIMETRY.db")
