@@ -3,9 +3,10 @@ Imports DYASTIMA_GUI
 
 ''' <summary>Runs and their databases, made by the scenario's own generate_db as Simulate does.</summary>
 Module run_data
-    Function make_run(id As String) As String
+    Function make_run(id As String, Optional change As Action(Of scenario) = Nothing) As String
         Dim s As scenario = valid_scenario()
-        s.check()
+        If change IsNot Nothing Then change(s)
+        Assert.Equal("", s.check())
         Directory.CreateDirectory("results/" & id)
         s.generate_db(id)
         Return id

@@ -43,11 +43,9 @@ Public Class simulation_tests
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         Dim sphere As Func(Of String, String, Double) = Function(id, radius)
-                                                            Dim s As scenario = valid_scenario()
-                                                            s.geometry = "SPHERE" : s.radius = radius
-                                                            Assert.Equal("", s.check())
-                                                            Directory.CreateDirectory("results/" & id)
-                                                            s.generate_db(id)
+                                                            make_run(id, Sub(s)
+                                                                             s.geometry = "SPHERE" : s.radius = radius
+                                                                         End Sub)
                                                             Return query("results/" & id & "/" & id & ".db", "SELECT normalization FROM altitude_map WHERE altitude = 0").Single()(0)
                                                         End Function
         Try
