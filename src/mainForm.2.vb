@@ -125,7 +125,7 @@ Partial Public Class mainForm
       ' than one cell is selected.
       Dim rowindex As Integer = dg.SelectedCells.Item(0).RowIndex
       Dim columnindex As Integer = dg.SelectedCells.Item(0).ColumnIndex
-      Dim textlines As String() = Clipboard.GetText.ToString.Split(vbNewLine)
+      Dim textlines As String() = Clipboard.GetText.Split(vbNewLine)
 
       ' Loop over each selected cell
       For l As Integer = 0 To textlines.Count - 1

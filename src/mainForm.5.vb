@@ -343,7 +343,7 @@ Partial Public Class mainForm
             End If
             ' The first file is numbered 1, and a StreamWriter opened on an existing path
             ' overwrites it, so earlier exports of the same table are replaced.
-            csv = New StreamWriter((".\results\" & path & "\CSVs\" & table & "_" & csvcount & ".csv").ToString)
+            csv = New StreamWriter(".\results\" & path & "\CSVs\" & table & "_" & csvcount & ".csv")
             csv.WriteLine(header)
             ' Output is ordered by altitude, then by particle, both ascending.
             For a As Integer = 0 To altlist.Count - 1
@@ -374,7 +374,7 @@ Partial Public Class mainForm
                         csv.Close()
                         ' Later files are numbered 2, 3 and so on, and each starts with its own
                         ' header line.
-                        csv = New StreamWriter((".\results\" & path & "\CSVs\" & table & "_" & csvcount & ".csv").ToString)
+                        csv = New StreamWriter(".\results\" & path & "\CSVs\" & table & "_" & csvcount & ".csv")
                         csv.WriteLine(header)
                     End If
                     ' Rows come from the view named after the table, while the counts come from

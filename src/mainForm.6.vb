@@ -13,8 +13,7 @@ Partial Public Class mainForm
     Private Function help_message(ByVal x As Label) As String
         Try
             Dim message As String = Nothing
-            Dim control As String = x.Name
-            Select Case control
+            Select Case x.Name
                 Case id_hlp.Name
                     ' Chr(34) inserts a double quote, which cannot appear directly inside the
                     ' string literal.

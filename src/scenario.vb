@@ -80,10 +80,10 @@ Public Class scenario
             tracking_cut = New DataTable("tracking_cut")
             layers.Columns.Add("layers_1", GetType(String))
             For i = 0 To 1
-                temperature.Columns.Add("temperature_" + (CDbl(i.ToString) + CDbl(1)).ToString, GetType(String))
-                production_cut.Columns.Add("production_cut_" + (CDbl(i.ToString) + CDbl(1)).ToString, GetType(String))
-                simulation_cut.Columns.Add("simulation_cut_" + (CDbl(i.ToString) + CDbl(1)).ToString, GetType(String))
-                tracking_cut.Columns.Add("tracking_cut_" + (CDbl(i.ToString) + CDbl(1)).ToString, GetType(String))
+                temperature.Columns.Add("temperature_" + (i + 1).ToString, GetType(String))
+                production_cut.Columns.Add("production_cut_" + (i + 1).ToString, GetType(String))
+                simulation_cut.Columns.Add("simulation_cut_" + (i + 1).ToString, GetType(String))
+                tracking_cut.Columns.Add("tracking_cut_" + (i + 1).ToString, GetType(String))
             Next
             sectionstart = New List(Of String)
             sectionend = New List(Of String)
@@ -108,7 +108,7 @@ Public Class scenario
             sectionend.Add(Nothing)
             composition.Add(New DataTable("composition"))
             For i = 0 To 1
-                composition(composition.Count - 1).Columns.Add("composition_" + (CDbl(i.ToString) + CDbl(1)).ToString, GetType(String))
+                composition(composition.Count - 1).Columns.Add("composition_" + (i + 1).ToString, GetType(String))
             Next
             currentcomposition = composition.Count - 1
         Catch ex As Exception
@@ -126,7 +126,7 @@ Public Class scenario
             maxazimuth.Add(Nothing)
             spectrum.Add(New DataTable("spectrum"))
             For i = 0 To 1
-                spectrum(spectrum.Count - 1).Columns.Add("spectrum_" + (CDbl(i.ToString) + CDbl(1)).ToString, GetType(String))
+                spectrum(spectrum.Count - 1).Columns.Add("spectrum_" + (i + 1).ToString, GetType(String))
             Next
             currentspectrum = spectrum.Count - 1
         Catch ex As Exception
@@ -248,24 +248,14 @@ Public Class scenario
             Dim i As Integer
             For i = 0 To composition.Count - 1
                 'validate sectionstart
-                Dim datastart As String = sectionstart.Item(i)
-                Dim minstart As Double = 0
-                Dim minequalstart As Boolean = True
-                Dim maxstart As Double? = Nothing
-                Dim maxequalstart As Boolean = False
-                Dim errorstart As Boolean = valid_number(datastart, minstart, minequalstart, maxstart, maxequalstart)
+                Dim validstart As Boolean = valid_number(sectionstart.Item(i), 0, True, Nothing, False)
                 'validate sectionend
-                Dim dataend As String = sectionend.Item(i)
-                Dim minend As Double = 0
-                Dim minequalend As Boolean = True
-                Dim maxend As Double? = Nothing
-                Dim maxequalend As Boolean = False
-                Dim errorend As Boolean = valid_number(dataend, minend, minequalend, maxend, maxequalend)
+                Dim validend As Boolean = valid_number(sectionend.Item(i), 0, True, Nothing, False)
                 'check that errors of sectionstart and sectionend
-                If Not errorstart Then error_message += "Section " + (i + 1).ToString + ": Starting Altitude value" + vbCrLf
-                If Not errorend Then error_message += "Section " + (i + 1).ToString + ": Ending Altitude value" + vbCrLf
+                If Not validstart Then error_message += "Section " + (i + 1).ToString + ": Starting Altitude value" + vbCrLf
+                If Not validend Then error_message += "Section " + (i + 1).ToString + ": Ending Altitude value" + vbCrLf
                 'check that sectionend>sectionstart
-                If errorstart And errorend Then
+                If validstart And validend Then
                     Dim start As Double? = toNumber(sectionstart.Item(i))
                     Dim endd As Double? = toNumber(sectionend.Item(i))
                     Dim check As Boolean? = start >= endd
@@ -752,13 +742,12 @@ Public Class scenario
                 End If
                 If spectrum(c).Rows.Count > 1 Then
                     For i = 0 To spectrum(c).Rows.Count - 2
-                        Dim int_old As Double = integral
                         ' Trapezoid rule: (f1 + f2) x (E2 - E1) / 2. For example, points (1, 10)
                         ' and (3, 6) add 16.
                         Dim base As Double? = toNumber(spectrum(c).Rows(i + 1).Item(1)) + toNumber(spectrum(c).Rows(i).Item(1))
                         Dim height As Double? = toNumber(spectrum(c).Rows(i + 1).Item(0)) - toNumber(spectrum(c).Rows(i).Item(0))
                         Dim traprule As Double? = (base * height) / 2
-                        integral = int_old + traprule
+                        integral += traprule
                     Next
                 End If
 
@@ -769,8 +758,7 @@ Public Class scenario
                 ' zenith 0-90 and azimuth 0-360 give 0.5 x 2 pi = pi, the factor in the rule
                 ' above.
                 Dim zen_dif As Double = ((Math.Pow(Math.Sin(toNumber(maxzenith(c) * Math.PI / 180)), 2) / 2) - (Math.Pow(Math.Sin(toNumber(minzenith(c) * Math.PI / 180)), 2) / 2))
-                Dim solidanglediff_small As Double = (azi_dif * zen_dif * Math.PI) / 180
-                solidanglediff = solidanglediff_small
+                solidanglediff = (azi_dif * zen_dif * Math.PI) / 180
                 flux += integral * solidanglediff
             Next
             Return flux
@@ -788,7 +776,7 @@ Public Class scenario
     ''' </summary>
     Private Function toNumber(ByVal x As String) As Double?
         Try
-            Return CDbl(Convert.ToDouble(x.Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
+            Return Convert.ToDouble(x.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
             MsgBox(ex.Message)
             Return Nothing
@@ -1238,19 +1226,17 @@ Public Class scenario
                 End If
                 If spectrum(i).Rows.Count > 1 Then
                     For j = 0 To spectrum(i).Rows.Count - 2
-                        Dim int_old As Double = integral
                         Dim base As Double? = toNumber(spectrum(i).Rows(j + 1).Item(1)) + toNumber(spectrum(i).Rows(j).Item(1))
                         Dim height As Double? = toNumber(spectrum(i).Rows(j + 1).Item(0)) - toNumber(spectrum(i).Rows(j).Item(0))
                         Dim traprule As Double? = (base * height) / 2
-                        integral = int_old + traprule
+                        integral += traprule
                     Next
                 End If
 
                 'consider the effect of the solid angle in the flux
                 Dim azi_dif As Double? = toNumber(maxazimuth.Item(i)) - toNumber(minazimuth.Item(i))
                 Dim zen_dif As Double = ((Math.Pow(Math.Sin(toNumber(maxzenith.Item(i) * Math.PI / 180)), 2) / 2) - (Math.Pow(Math.Sin(toNumber(minzenith.Item(i) * Math.PI / 180)), 2) / 2))
-                Dim solidanglediff_small As Double = (azi_dif * zen_dif * Math.PI) / 180
-                solidanglediff = solidanglediff_small
+                solidanglediff = (azi_dif * zen_dif * Math.PI) / 180
 
                 generated += CStr(integral) + " " + CStr(solidanglediff) + " " + particle.Item(i) + " " + minzenith.Item(i) + " " + maxzenith.Item(i) + " " + minazimuth.Item(i) + " " + maxazimuth.Item(i) + " "
                 For k = 0 To spectrum(i).Rows.Count - 1
