@@ -222,16 +222,16 @@ Partial Public Class mainForm
 
   Private Sub dg_to_dt(ByRef source As DataGridView, ByRef target As DataTable)
     Try
-      Dim msg As Integer
-      If source.AllowUserToAddRows Then msg = 2
-      If source.AllowUserToAddRows = False Then msg = 1
+      Dim end_offset As Integer
+      If source.AllowUserToAddRows Then end_offset = 2
+      If source.AllowUserToAddRows = False Then end_offset = 1
       ' The target is emptied first, so stale rows never survive. Column j of the grid is written
       ' to column j of the table, so the table needs at least as many columns as the grid.
       target.Clear()
       ' With AllowUserToAddRows on, the last grid row is the empty new-row placeholder, so it is
       ' skipped. For example, 5 grid rows give i = 0 to 3, which copies 4 rows; without the
       ' option, i = 0 to 4 copies all 5.
-      For i As Integer = 0 To source.Rows.Count - msg
+      For i As Integer = 0 To source.Rows.Count - end_offset
         target.Rows.Add()
         For j As Integer = 0 To source.Columns.Count - 1
           If source.Item(j, i).Value IsNot Nothing Then

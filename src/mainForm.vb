@@ -23,7 +23,7 @@ Partial Public Class mainForm
     Private datasets_aborted As Boolean
     'Index of the next file to retrieve.
     Private datasets_index As Integer
-    ' Private data reader for sql results
+    ' Grid that the right-click menu acts on
     Private dg As Object
     'temporay value to check the type of layers
     'temporay varible to check the type of spectrum

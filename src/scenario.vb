@@ -934,10 +934,10 @@ Public Class scenario
         Try
             Dim calculated As String = ""
             'altitude step of each iteration
-            Dim scenario_plus As Double = 1
+            Dim altitude_step As Double = 1
             Dim i As Integer = 0 'row of the temperature table
             Dim j As Integer = 0 'section of the composition
-            Dim temperature1 As Double 'temperature at the current altitude
+            Dim current_temperature As Double 'temperature at the current altitude
             Dim tempgradient As Double 'temperature gradient of the current temperature row
             Dim molar_mass As Double 'mean molar mass
             Dim current_altitude As Double
@@ -956,7 +956,7 @@ Public Class scenario
             Dim map_altitude As Double 'next altitude stored in altitude_map
             Dim flux As Double 'flux to be stored at each altitude
 
-            temperature1 = toNumber(temperature.Rows.Item(i).Item(1)) + 273.15
+            current_temperature = toNumber(temperature.Rows.Item(i).Item(1)) + 273.15
             ' This needs a second temperature row. The first temperature altitude is 0, and the
             ' last equals the last section end, which is above 0. So at least two rows exist
             ' whenever check reaches this.
@@ -981,7 +981,7 @@ Public Class scenario
             current_g = sg * rsq
             ' Ideal-gas density with R = 8314 J/(kmol K): a molar mass in g/mol and a pressure in
             ' pascals give kg/m3.
-            current_density = (current_pressure * molar_mass) / (8314 * temperature1)
+            current_density = (current_pressure * molar_mass) / (8314 * current_temperature)
             ' Depth is P/g in kg/m2, and the factor 0.1 turns it into g/cm2. For example, 101325
             ' Pa at g = 9.81 m/s2 gives about 1032.9 g/cm2.
             current_depth = 0.1 * current_pressure / current_g
@@ -1003,13 +1003,13 @@ Public Class scenario
             ' scaling below changes it with height.
             flux = calculate_flux()
             ' The loop stops before reaching top_altitude. The remaining part of 0 to
-            ' scenario_plus metres is done after the loop, so the last division ends exactly at
+            ' altitude_step metres is done after the loop, so the last division ends exactly at
             ' the top.
-            While current_altitude + scenario_plus < top_altitude
-                current_altitude = current_altitude + scenario_plus
+            While current_altitude + altitude_step < top_altitude
+                current_altitude = current_altitude + altitude_step
                 ' Hydrostatic step: pressure drops by density times g times step, using the
                 ' density and g from the end of the previous step.
-                current_pressure = current_pressure - ((current_density * current_g) * scenario_plus)
+                current_pressure = current_pressure - ((current_density * current_g) * altitude_step)
                 sg = toNumber(g)
                 rsq = Math.Pow((1000 * toNumber(radius)) / (1000 * toNumber(radius) + current_altitude), 2)
                 current_g = sg * rsq
@@ -1021,7 +1021,7 @@ Public Class scenario
                     ' Inside a temperature interval the temperature is advanced by gradient times
                     ' step. Once a row is crossed it is recomputed from that row instead, so the
                     ' step increments never carry past a row.
-                    temperature1 = temperature1 + (tempgradient * scenario_plus)
+                    current_temperature = current_temperature + (tempgradient * altitude_step)
                 End If
 
                 If current_altitude >= next_altitude Then
@@ -1036,15 +1036,15 @@ Public Class scenario
                     ' Restart from the row the step now lies in and add the gradient over the part
                     ' above that row. This gives the linearly interpolated temperature at
                     ' current_altitude.
-                    temperature1 = toNumber(temperature.Rows(i).Item(1)) + 273.15
+                    current_temperature = toNumber(temperature.Rows(i).Item(1)) + 273.15
                     tempgradient = (toNumber(temperature.Rows(i + 1).Item(1)) - toNumber(temperature.Rows(i).Item(1))) / (toNumber(temperature.Rows(i + 1).Item(0)) - toNumber(temperature.Rows(i).Item(0)))
                     'add the increment of temperature from row i up to the current altitude
-                    temperature1 = temperature1 + tempgradient * (current_altitude - toNumber(temperature.Rows(i).Item(0)))
+                    current_temperature = current_temperature + tempgradient * (current_altitude - toNumber(temperature.Rows(i).Item(0)))
                 End If
 
                 previous_density = current_density
-                current_density = (current_pressure * molar_mass) / (8314 * temperature1)
-                layer_mass += ((previous_density + current_density) * scenario_plus) / 2
+                current_density = (current_pressure * molar_mass) / (8314 * current_temperature)
+                layer_mass += ((previous_density + current_density) * altitude_step) / 2
                 ' A division is closed when the density has moved by at least the Density Change
                 ' percentage from the reference density, or when the step reaches the end of the
                 ' composition section. For example, with Density Change 10 and a reference of 1.2,
@@ -1090,7 +1090,7 @@ Public Class scenario
                     ' range holds it: the mean of the two step-end depths and the density at the
                     ' upper end. A layer exactly at top_altitude is never inside such a range and
                     ' is set after the loop.
-                    For Each layer_row As DataRow In tracking_output.Select("altitude>=" + CStr(current_altitude - scenario_plus) + " and altitude<" + CStr(current_altitude))
+                    For Each layer_row As DataRow In tracking_output.Select("altitude>=" + CStr(current_altitude - altitude_step) + " and altitude<" + CStr(current_altitude))
                         layer_row(1) = (previous_depth + current_depth) / 2
                         layer_row(2) = current_density
                     Next
@@ -1101,13 +1101,13 @@ Public Class scenario
                     ' depth <= layer < previous depth, and it gets the altitude at the step's
                     ' midpoint. Layers outside the depths these steps span keep a null altitude.
                     For Each layer_row As DataRow In tracking_output.Select("depth>=" + CStr(current_depth) + " and depth<" + CStr(previous_depth))
-                        layer_row(0) = ((2 * current_altitude) - scenario_plus) / 2
+                        layer_row(0) = ((2 * current_altitude) - altitude_step) / 2
                         layer_row(2) = current_density
                     Next
                 End If
 
                 'here comes the quick fix for mc_source module
-                If map_altitude >= (current_altitude - scenario_plus) And map_altitude < current_altitude Then
+                If map_altitude >= (current_altitude - altitude_step) And map_altitude < current_altitude Then
                     ' One altitude_map row is written per 1000 m starting at 0. It is written in
                     ' the step whose range holds map_altitude, using the same mid-step depth as
                     ' the tracking layers.
@@ -1132,9 +1132,9 @@ Public Class scenario
             sg = toNumber(g)
             rsq = Math.Pow((1000 * toNumber(radius)) / (1000 * toNumber(radius) + top_altitude), 2)
             current_g = sg * rsq
-            temperature1 = temperature1 + (tempgradient * (top_altitude - current_altitude))
+            current_temperature = current_temperature + (tempgradient * (top_altitude - current_altitude))
             previous_density = current_density
-            current_density = (current_pressure * molar_mass) / (8314 * temperature1)
+            current_density = (current_pressure * molar_mass) / (8314 * current_temperature)
             layer_mass += ((previous_density + current_density) * (top_altitude - current_altitude)) / 2
             current_depth = 0.1 * current_pressure / current_g
             min_depth = current_depth
@@ -1180,12 +1180,12 @@ Public Class scenario
     End Function
 
     ''' <summary>
-    ''' Writes the settings text and the results database for scenario x under .\results\x\. This
+    ''' Writes the settings text and the results database for run idfolder under .\results\idfolder\. This
     ''' needs the derived tables and altitude_map_query from a check that returned no errors. The
     ''' folder must already exist, and the CREATE statements fail if the tables are already there,
     ''' which ends in the message box.
     ''' </summary>
-    Sub generate_db(ByVal x As String)
+    Sub generate_db(ByVal idfolder As String)
         Dim myconn As SQLite.SQLiteConnection = Nothing
         Try
             Dim generated As String = ""
@@ -1197,13 +1197,13 @@ Public Class scenario
                 generated += sectionstart.Item(i) + " " + sectionend.Item(i) + " "
                 For j = 0 To composition(i).Rows.Count - 1
                     'here comes a second quick fix for the mc_source
-                    Dim k As String = composition(i).Rows(j).Item(0)
+                    Dim molecule As String = composition(i).Rows(j).Item(0)
                     ' Subscript digits in molecule names become ASCII digits in the settings text,
                     ' while the tables keep the subscript form.
                     For p = 48 To 57
-                        k = k.Replace(ChrW(8320 + (p - 48)), Chr(p))
+                        molecule = molecule.Replace(ChrW(8320 + (p - 48)), Chr(p))
                     Next
-                    generated &= k + " " & composition(i).Rows(j).Item(1) & " "
+                    generated &= molecule + " " & composition(i).Rows(j).Item(1) & " "
                 Next
                 ' This drops the trailing space. Every line built this way holds at least one
                 ' item, which the checks guarantee.
@@ -1297,19 +1297,19 @@ Public Class scenario
             Next
             generated = generated.Substring(0, generated.Length - 1) + vbCrLf
             For j = 0 To molecules_output.Rows.Count - 1
-                Dim k As String = molecules_output.Rows(j).Item(0)
+                Dim molecule As String = molecules_output.Rows(j).Item(0)
                 For p = 48 To 57
-                    k = k.Replace(ChrW(8320 + (p - 48)), Chr(p))
+                    molecule = molecule.Replace(ChrW(8320 + (p - 48)), Chr(p))
                 Next
-                generated &= k + " " & molecules_output.Rows(j).Item(1) & " " & molecules_output.Rows(j).Item(2) & " "
+                generated &= molecule + " " & molecules_output.Rows(j).Item(1) & " " & molecules_output.Rows(j).Item(2) & " "
             Next
             generated = generated.Substring(0, generated.Length - 1) + vbCrLf
             For j = 0 To mixtures_output.Rows.Count - 1
-                Dim k As String = mixtures_output.Rows(j).Item(1)
+                Dim molecule As String = mixtures_output.Rows(j).Item(1)
                 For p = 48 To 57
-                    k = k.Replace(ChrW(8320 + (p - 48)), Chr(p))
+                    molecule = molecule.Replace(ChrW(8320 + (p - 48)), Chr(p))
                 Next
-                generated &= mixtures_output.Rows(j).Item(0) & " " & k & " " & mixtures_output.Rows(j).Item(2) & " " & mixtures_output.Rows(j).Item(3) & " " & mixtures_output.Rows(j).Item(4) & " "
+                generated &= mixtures_output.Rows(j).Item(0) & " " & molecule & " " & mixtures_output.Rows(j).Item(2) & " " & mixtures_output.Rows(j).Item(3) & " " & mixtures_output.Rows(j).Item(4) & " "
             Next
             generated = generated.Substring(0, generated.Length - 1) + vbCrLf
             For j = 0 To division_output.Rows.Count - 1
@@ -1318,7 +1318,7 @@ Public Class scenario
             generated = generated.Substring(0, generated.Length - 1) + vbCrLf
 
             'actual db part
-            myconn = New SQLite.SQLiteConnection("URI=file:.\results\" + x + "\" + x + ".db")
+            myconn = New SQLite.SQLiteConnection("URI=file:.\results\" + idfolder + "\" + idfolder + ".db")
             myconn.Open()
 
             Dim mycomm As New SQLite.SQLiteCommand(myconn)
@@ -1355,7 +1355,7 @@ Public Class scenario
 
             ' This must come after the main database is filled, because it reads settings and
             ' altitude_map back from it.
-            generate_db_dosimetry(x)
+            generate_db_dosimetry(idfolder)
         Catch ex As Exception
             If myconn IsNot Nothing Then myconn.Close()
             MsgBox(ex.Message)
@@ -1363,15 +1363,15 @@ Public Class scenario
     End Sub
 
     ''' <summary>
-    ''' Creates x_DOSIMETRY.db beside the main database with a copy of its settings text and
+    ''' Creates idfolder_DOSIMETRY.db beside the main database with a copy of its settings text and
     ''' altitude_map.
     ''' </summary>
-    Sub generate_db_dosimetry(ByVal x As String)
+    Sub generate_db_dosimetry(ByVal idfolder As String)
         Try
             Dim inputs As String = ""
             'copy the settings and the altitude map from the results database
-            Dim mchits As String = ""
-            Dim myconn As New SQLite.SQLiteConnection("URI=file:.\results\" + x + "\" + x + ".db")
+            Dim altitude_map_inserts As String = ""
+            Dim myconn As New SQLite.SQLiteConnection("URI=file:.\results\" + idfolder + "\" + idfolder + ".db")
             myconn.Open()
             Dim mycomm As New SQLite.SQLiteCommand(myconn)
             mycomm.CommandText = "SELECT `arguments` from `settings`;"
@@ -1384,13 +1384,13 @@ Public Class scenario
             mycomm.CommandText = "SELECT `altitude`,`depth`,`density`,`normalization` from `altitude_map`;"
             reader = mycomm.ExecuteReader()
             While reader.Read()
-                mchits &= "INSERT OR IGNORE INTO `altitude_map` (`altitude`,`depth`,`density`,`normalization`) VALUES (" & reader(0) & "," & reader(1) & "," & reader(2) & "," & reader(3) & ");"
+                altitude_map_inserts &= "INSERT OR IGNORE INTO `altitude_map` (`altitude`,`depth`,`density`,`normalization`) VALUES (" & reader(0) & "," & reader(1) & "," & reader(2) & "," & reader(3) & ");"
             End While
             reader.Close()
             myconn.Close()
 
             'save all info related to dosimetry in its own database
-            Dim myconn2 As New SQLite.SQLiteConnection("URI=file:.\results\" + x + "\" + x + "_DOSIMETRY.db")
+            Dim myconn2 As New SQLite.SQLiteConnection("URI=file:.\results\" + idfolder + "\" + idfolder + "_DOSIMETRY.db")
             myconn2.Open()
             Dim mycomm2 As New SQLite.SQLiteCommand(myconn2)
 
@@ -1407,7 +1407,7 @@ Public Class scenario
             mycomm2.CommandText = "CREATE VIEW `view_results` AS SELECT `total_results`.`setup`, `total_results`.`altitude`, `altitude_map`.`depth`, `altitude_map`.`density`, `total_results`.`particle`, `altitude_map`.`normalization` * `total_results`.`non_ionizing_energy`/`total_iterations`.`primaries`, `altitude_map`.`normalization` * `total_results`.`ionizing_energy`/ `total_iterations`.`primaries`,`altitude_map`.`normalization` * `total_results`.`ionizing_energy`/(`total_iterations`.`mass` * `total_iterations`.`primaries`), `altitude_map`.`normalization` * `total_results`.`equivelent_ionizing_energy`/(`total_iterations`.`mass` * `total_iterations`.`primaries`) FROM (SELECT `setup`, `altitude`, `particle`, SUM(`non_ionizing_energy`) AS `non_ionizing_energy`, SUM(`ionizing_energy`) AS `ionizing_energy`, SUM(`equivelent_ionizing_energy`) AS `equivelent_ionizing_energy` FROM `results` GROUP BY  `setup`, `altitude`, `particle`) AS `total_results` LEFT JOIN `altitude_map` ON `total_results`.`altitude`=`altitude_map`.`altitude` LEFT JOIN (SELECT `setup`, `mass`, `altitude`, SUM(`primaries`) AS `primaries` FROM `iterations` GROUP BY `setup`,`altitude`) AS `total_iterations` ON `total_results`.`setup`=`total_iterations`.`setup` AND `total_results`.`altitude`=`total_iterations`.`altitude` ORDER BY `total_results`.`setup` ASC, `total_results`.`altitude` ASC, `total_results`.`particle` ASC;"
             mycomm2.ExecuteNonQuery()
 
-            mycomm2.CommandText = "INSERT INTO `settings` (`arguments`) VALUES (@arguments);" + mchits
+            mycomm2.CommandText = "INSERT INTO `settings` (`arguments`) VALUES (@arguments);" + altitude_map_inserts
             mycomm2.Parameters.AddWithValue("@arguments", inputs)
             mycomm2.ExecuteNonQuery()
             myconn2.Close()
