@@ -3,7 +3,7 @@
 which these machines cannot reach.
 
 It makes small archives named and laid out as the GUI expects them, taking the names from the
-form's own lists in src/mainForm.2.vb: the library zip, whose top folder holds bin/, and one
+form's own lists in src/mainForm.grids.vb: the library zip, whose top folder holds bin/, and one
 .tar.gz per dataset holding its dataset folder. It writes apps/dyastima/geant4links with the
 seven lines that catch_geant4links reads, points downloads.example at this machine in
 /etc/hosts (once), and serves the whole over HTTPS on 127.0.0.1 port 443 until it is stopped.
@@ -23,7 +23,7 @@ import zipfile
 SITE = 'https://downloads.example/'
 CERTIFICATE = '/usr/local/share/ca-certificates/downloads_example.crt'
 KEY = '/etc/ssl/private/downloads_example.key'
-FORM = os.path.join(os.path.dirname(os.path.abspath(__file__)), '..', 'src', 'mainForm.2.vb')
+FORM = os.path.join(os.path.dirname(os.path.abspath(__file__)), '..', 'src', 'mainForm.grids.vb')
 
 
 def form_lists():
