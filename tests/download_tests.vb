@@ -1,6 +1,6 @@
 Imports DYASTIMA_GUI
 
-''' <summary>Jobs 15 and 16: the Download buttons take the current links from the stand-in site.</summary>
+''' <summary>The Download buttons take the current links from the stand-in site.</summary>
 Public Class download_tests
     Implements IDisposable
     Private ReadOnly site As Process

@@ -1,6 +1,6 @@
 Imports DYASTIMA_GUI
 
-''' <summary>Jobs 3 to 9 and 14: what the main window edits by itself.</summary>
+''' <summary>What the main window edits by itself.</summary>
 Public Class editing_tests
     Private ReadOnly N2 As String = "N" & ChrW(8322)
 

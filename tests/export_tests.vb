@@ -1,6 +1,6 @@
 Imports DYASTIMA_GUI
 
-''' <summary>Jobs 17 and 19: results that the simulation programs would write, exported to CSV.</summary>
+''' <summary>Results that the simulation programs would write, exported to CSV.</summary>
 Public Class export_tests
     Public Sub New()
         lay_out()

@@ -4,7 +4,7 @@ Imports ICSharpCode.SharpZipLib.Tar
 Imports ICSharpCode.SharpZipLib.Zip
 Imports DYASTIMA_GUI
 
-''' <summary>Job 20 and the unpacking that the downloads rest on.</summary>
+''' <summary>The public unzip call and the unpacking that the downloads rest on.</summary>
 Public Class extraction_tests
     Private ReadOnly folder As String
 

@@ -1,7 +1,7 @@
 Imports DYASTIMA_GUI
 
 ''' <summary>
-''' The scenario of the build issue's example: an Earth-like planet that check accepts.
+''' An Earth-like planet that check accepts.
 ''' </summary>
 Module scenario_data
     Function rows(table As DataTable, ParamArray values As String()) As DataTable

@@ -1,6 +1,6 @@
 Imports DYASTIMA_GUI
 
-''' <summary>Jobs 11, 12, 13 and 18: the form starts the Geant4 programs (their stand-in here).</summary>
+''' <summary>The form starts the Geant4 programs (their stand-in here).</summary>
 Public Class simulation_tests
     Private geant4 As String
 

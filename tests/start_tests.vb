@@ -1,6 +1,6 @@
 Imports DYASTIMA_GUI
 
-''' <summary>Jobs 1 and 2: the program as the launcher starts it, in its own process.</summary>
+''' <summary>The program as the launcher starts it, in its own process.</summary>
 Public Class start_tests
     Private Const title As String = "DYASTIMA - Simulation"
 
